@@ -54,8 +54,7 @@ Public Class frmBrowse
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ayatfrom = lstayat.SelectedIndex + 1
-        ' surahnumber gets pos_ayat here, while Button2 passes the chapter number.
-        surahnumber = surat(lstSurat.SelectedIndex + 1).pos_ayat
+        surahnumber = lstSurat.SelectedIndex + 1
 
 
         GetAyatM(surahnumber, ayatfrom)
@@ -198,7 +197,7 @@ Public Class frmBrowse
 
         ayatfrom = lstayat.SelectedIndex + 1
 
-        surahnumber = surat(lstSurat.SelectedIndex + 1).pos_ayat
+        surahnumber = lstSurat.SelectedIndex + 1
 
         GetTerjemahM(surahnumber, ayatfrom, ayatfrom)
     End Sub

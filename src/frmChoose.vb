@@ -381,9 +381,9 @@ Public Class frmChoose
         Dim g, h As Integer
         filenya.FileName = curTerjamah
         Dim lr As String
-        ' The direction is taken from the first three characters of curTerjamah. lr keeps the
-        ' choice for the loops below.
-        If curTerjamah.Substring(0, 3) = "R2L" Then
+        ' The direction is taken from the first three characters of the file's name. lr keeps
+        ' the choice for the loops below.
+        If Mid(curTerjamah, InStrRev(curTerjamah, "\") + 1, 3) = "R2L" Then
             applicationObject.Selection.RtlPara()
             applicationObject.Selection.RtlRun()
             lr = "R"

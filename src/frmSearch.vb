@@ -19,8 +19,8 @@ Public Class frmSearch
     ''' </summary>
     Dim itung() As Integer 'ayah ke berapa
     Dim tandabaca(35) As String 'pembersihan tanda baca
-    Dim fontarab As New Font("KFGQPC Uthmanic Script HAFS", 14)
-    Dim fontnormal As New Font("Arial", 10)
+    Dim fontarab As New System.Drawing.Font("KFGQPC Uthmanic Script HAFS", 14)
+    Dim fontnormal As New System.Drawing.Font("Arial", 10)
     Dim ygdisearch As String = ""
     Dim h As String = ""
     Dim HH As String = ""
@@ -42,7 +42,7 @@ Public Class frmSearch
             ' of a verse.
             H = " " & filenya.Isi2(i) & " "
             arabgundul(i) = hapustanda(H)
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
         Next
 
         Me.Cursor = Cursors.Default
@@ -59,7 +59,7 @@ Public Class frmSearch
             ' search. The display turns " - " back into "-".
             H = H.Replace("-", " - ")
             translation(i) = H
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
         Next
 
 
@@ -549,7 +549,7 @@ Public Class frmSearch
 
         c = ygdisearch.Split(" ")
         ' A free match is a substring anywhere in the verse, even across word boundaries.
-        If HH.IndexOf(ygdisearch.Trim) >= 0 Then
+        If HH.IndexOf(ygdisearch.Trim.ToLower) >= 0 Then
             lstHasil.Items.Add("[" & surat(f).nama_dun & ":" & currPositionSearchAyah - surat(f).pos_ayat & "]")
             itung(count) = currPositionSearchAyah
             count = count + 1
@@ -691,7 +691,7 @@ Public Class frmSearch
             surahnumber = carisurah(itung(lstHasil.SelectedIndex))
             ayatfrom = itung(lstHasil.SelectedIndex) - surat(surahnumber).pos_ayat
 
-            filenya.FileName = cbTranslation.Text
+            curTerjamah = "\Translation\" & cbTranslation.Text
             GetTerjemahM(surahnumber, ayatfrom, ayatfrom)
         End If
     End Sub

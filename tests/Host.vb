@@ -1,0 +1,128 @@
+Imports System.Threading
+Imports Extensibility
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>
+''' Starts the add-in once in the Word stand-in, as the example does, on one UI thread that runs
+''' its window; the tests run their steps on that thread through Ui.
+''' </summary>
+Public Module Host
+    Public word As Word.Application
+    Public connect As Connect
+    Public custom As Array = New Object() {}
+
+    Sub New()
+        ' The UI thread keeps to locals: Host's fields are not usable until this constructor ends.
+        Dim app As Word.Application = Nothing, addIn As Connect = Nothing, args As Array = custom
+        Dim started As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                Global.QuranInMsWordVer2.My.MySettings.Default.Reset()
+                                app = New Word.Application
+                                addIn = New Connect
+                                addIn.OnConnection(app, ext_ConnectMode.ext_cm_Startup, New Microsoft.Office.Core.COMAddIn, args)
+                                addIn.OnStartupComplete(args)
+                                app.Show()
+                                started.Set()
+                                System.Windows.Forms.Application.Run(app)
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        started.WaitOne()
+        word = app
+        connect = addIn
+    End Sub
+
+    ''' <summary>Runs body on the UI thread with an empty document, and closes the forms it leaves open.</summary>
+    Public Sub Ui(ByVal body As Action)
+        word.Invoke(Sub()
+                        Document.Clear()
+                        Try
+                            body()
+                        Finally
+                            For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+                                If f IsNot word Then f.Close()
+                            Next
+                        End Try
+                    End Sub)
+    End Sub
+
+    Public ReadOnly Property Document As RichTextBox
+        Get
+            Return word.Controls.OfType(Of RichTextBox)().First()
+        End Get
+    End Property
+
+    ''' <summary>The items of a popup on the menu bar, or on the document's right-click menu.</summary>
+    Public Function MenuItems(ByVal rightClick As Boolean) As ToolStripItemCollection
+        Dim bar As ToolStrip = If(rightClick, CType(Document.ContextMenuStrip, ToolStrip), word.MainMenuStrip)
+        Return CType(bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Al-Quran"), ToolStripMenuItem).DropDownItems
+    End Function
+
+    Public Sub ClickMenu(ByVal caption As String, Optional ByVal rightClick As Boolean = False)
+        MenuItems(rightClick).Cast(Of ToolStripItem)().Single(Function(i) i.Text = caption).PerformClick()
+    End Sub
+
+    Public Function OpenForm(Of T As Form)() As T
+        Return System.Windows.Forms.Application.OpenForms.OfType(Of T)().SingleOrDefault()
+    End Function
+
+    ''' <summary>
+    ''' Calls start, which opens a modal form of class name; act runs on that form from inside its
+    ''' modal loop, and the form is closed if act leaves it open. Returns when start does.
+    ''' </summary>
+    Public Sub Modal(ByVal name As String, ByVal start As Action, ByVal act As Action(Of Form))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        Dim failure As Exception = Nothing
+        Dim seen As Boolean
+        AddHandler timer.Tick, Sub()
+                                   Dim f As Form = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = name AndAlso o.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   seen = True
+                                   Try
+                                       act(f)
+                                   Catch ex As Exception
+                                       failure = ex
+                                   End Try
+                                   If f.Visible Then f.Close()
+                               End Sub
+        timer.Start()
+        start()
+        timer.Dispose()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Assert.True(seen, name & " was not shown")
+    End Sub
+
+    ''' <summary>The text of a message box, which Mono draws rather than puts in a control.</summary>
+    Public Function MessageText(ByVal box As Form) As String
+        Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+    End Function
+
+    ''' <summary>Line n of a data file beside the add-in, such as asli.txt, the text of absolute verse n.</summary>
+    Public Function DataLine(ByVal file As String, ByVal n As Integer) As String
+        Return IO.File.ReadAllLines(IO.Path.Combine(App_Path(), file))(n - 1)
+    End Function
+
+    ''' <summary>Lets the UI thread run its timers and messages until done is true.</summary>
+    Public Sub WaitFor(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 60)
+        Dim limit As Date = Now.AddSeconds(seconds)
+        While Not done()
+            Assert.True(Now < limit, "timed out")
+            System.Windows.Forms.Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>A key press or release as Windows hands it to the thread's keyboard hooks (the user32 stand-in).</summary>
+    Public Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
+
+    Public Sub PressKeys(ByVal ParamArray keys() As Keys)
+        For Each k As Keys In keys
+            keybd_event(CByte(k), 0, 0, IntPtr.Zero)
+        Next
+        For Each k As Keys In keys.Reverse()
+            keybd_event(CByte(k), 0, 2, IntPtr.Zero)
+        Next
+    End Sub
+End Module
