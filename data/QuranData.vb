@@ -1,11 +1,7 @@
-Imports System.IO
-Imports System.Text
-Imports System.Text.RegularExpressions
-Imports Newtonsoft.Json.Linq
-
 ''' <summary>
-''' Writes the data files that the add-in reads beside its DLL, in the formats of PROJECT.md, from
-''' the npm packages quran-json (text, names, translations) and quran-meta (page starts).
+''' Writes the data files that the add-in reads beside its DLL, in the formats that Connect,
+''' defTerjemah and frmSearch read, from the npm packages quran-json (text, names, translations)
+''' and quran-meta (page starts).
 ''' Arguments: the node_modules folder, then the output folder.
 ''' </summary>
 Module QuranData

@@ -1,5 +1,3 @@
-Imports Extensibility
-
 ''' <summary>
 ''' The host's part: starts the Word stand-in, loads the add-in into it as Word does, and unloads
 ''' the add-in when the window closes.

@@ -1,11 +1,9 @@
-Imports Microsoft.Office.Core
-
 ''' <summary>
 ''' The add-in's shared state, the keyboard shortcuts, and the helpers that Connect and the forms call.
 ''' </summary>
 Module Module1
     Public applicationObject As Microsoft.Office.Interop.Word.Application
-    Public newMenu, kanan As CommandBarPopup
+    Public newMenu, kanan As Microsoft.Office.Core.CommandBarPopup
 
     Public Structure surah
         Dim nama_dun As String
@@ -69,7 +67,7 @@ Module Module1
     ''' <summary>Removes the Al-Quran menus that an earlier run left behind.</summary>
     Public Sub DeleteMenu()
         For Each t As String In New String() {"utama", "kananutama"}
-            Dim ctl As CommandBarControl = applicationObject.CommandBars.FindControl(, , t)
+            Dim ctl As Microsoft.Office.Core.CommandBarControl = applicationObject.CommandBars.FindControl(, , t)
             While ctl IsNot Nothing
                 ctl.Delete()
                 ctl = applicationObject.CommandBars.FindControl(, , t)

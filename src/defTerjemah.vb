@@ -240,9 +240,9 @@ Public Class defTerjemah
     End Function
 
     Function byteToString(ByVal qq() As Byte) As Byte()
-        Dim dd(UBound(qq) * 2 - 1) As Byte
+        Dim dd(UBound(qq) * 2 + 1) As Byte
         Dim i As Long
-        For i = 0 To UBound(qq) - 1
+        For i = 0 To UBound(qq)
             dd(i * 2) = qq(i)
             dd(i * 2 + 1) = 0
         Next
@@ -285,11 +285,6 @@ Public Class defTerjemah
 
                 FileGet(fp, nextIDX, ind + 1)
 
-                ' Reading past the last record sets the next offset to 0, so the last line runs to
-                ' the end of the file.
-                If EOF(fp) Then
-                    nextIDX.u = 0
-                End If
                 Seek(fp2, firstIDX.u)
                 If nextIDX.u = 0 Then
                     ' Adding 1 + pjMark cancels both the 1-based offset and the terminator

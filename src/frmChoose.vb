@@ -220,6 +220,7 @@ Public Class frmChoose
                 Exit Sub
             End If
             btOK.Text = "STOP"
+            unloade = False
         Else
             unloade = True
             applicationObject.ScreenUpdating = True

@@ -1,6 +1,5 @@
 ' Stand-in for Word: the Office command bars (Microsoft.Office.Core) that the add-in calls, shown
 ' as the Windows Forms menus of the Word stand-in's window, holding only what the add-in calls.
-Imports System.Windows.Forms
 
 Namespace Microsoft.Office.Core
     Public Enum MsoControlType

@@ -1,8 +1,6 @@
 ' Stand-in for Word: the Microsoft.Office.Interop.Word types that the add-in calls, on one plain
 ' Windows Forms window: a menu bar, and the document, a RichTextBox whose right-click menu is the
 ' "Text" command bar. It holds only what the add-in calls, and types into the document for real.
-Imports System.Windows.Forms
-Imports Microsoft.Office.Core
 
 Namespace Microsoft.Office.Interop.Word
     Public Enum WdParagraphAlignment
@@ -30,7 +28,7 @@ Namespace Microsoft.Office.Interop.Word
     Public Class Application
         Inherits Form
 
-        Public ReadOnly Property CommandBars As CommandBars
+        Public ReadOnly Property CommandBars As Microsoft.Office.Core.CommandBars
         Public ReadOnly Property Selection As Selection
         Public ReadOnly Property ActiveDocument As New Document
         ''' <summary>False while the add-in types a long run; the window is redrawn when it is set back to True.</summary>
@@ -54,7 +52,7 @@ Namespace Microsoft.Office.Interop.Word
             Controls.Add(document)
             Controls.Add(menuBar)
             MainMenuStrip = menuBar
-            CommandBars = New CommandBars(menuBar, document.ContextMenuStrip)
+            CommandBars = New Microsoft.Office.Core.CommandBars(menuBar, document.ContextMenuStrip)
             Selection = New Selection(document)
             System.Windows.Forms.Application.AddMessageFilter(New KeyboardFilter)
         End Sub

@@ -1,7 +1,3 @@
-Imports System.Threading
-Imports Extensibility
-Imports Word = Microsoft.Office.Interop.Word
-
 ''' <summary>
 ''' Starts the add-in once in the Word stand-in, as the example does, on one UI thread that runs
 ''' its window; the tests run their steps on that thread through Ui.
@@ -10,6 +6,10 @@ Public Module Host
     Public word As Word.Application
     Public connect As Connect
     Public custom As Array = New Object() {}
+    Private WithEvents watch As New System.Windows.Forms.Timer With {.Interval = 50}
+    Private expected As String
+    Private act As Action(Of Form)
+    Private failure As Exception
 
     Sub New()
         ' The UI thread keeps to locals: Host's fields are not usable until this constructor ends.
@@ -28,24 +28,62 @@ Public Module Host
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        started.WaitOne()
+        If Not started.WaitOne(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the Word stand-in did not start")
         word = app
         connect = addIn
     End Sub
 
-    ''' <summary>Runs body on the UI thread with an empty document, and closes the forms it leaves open.</summary>
+    ''' <summary>
+    ''' Runs body on the UI thread with an empty document, and closes the forms it leaves open. A
+    ''' modal form that no Modal call expects fails the test and is closed, so that none hangs the run.
+    ''' </summary>
     Public Sub Ui(ByVal body As Action)
         word.Invoke(Sub()
                         Document.Clear()
+                        failure = Nothing
+                        watch.Start()
                         Try
                             body()
                         Finally
+                            watch.Stop()
                             For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
                                 If f IsNot word Then f.Close()
                             Next
                         End Try
+                        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
                     End Sub)
     End Sub
+
+    Private Sub watch_Tick() Handles watch.Tick
+        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal AndAlso o.Visible).ToList()
+            watch.Stop()
+            If f.GetType().Name = expected Then
+                expected = Nothing
+                Try
+                    act(f)
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            ElseIf failure Is Nothing Then
+                failure = New Exception("unexpected " & f.GetType().Name & ": " & If(f.GetType().Name = "MessageBoxForm", MessageText(f), f.Text))
+            End If
+            If f.Visible Then f.Close()
+            watch.Start()
+        Next
+    End Sub
+
+    ''' <summary>Calls start, which opens a modal form of class name; act runs on that form from inside its modal loop.</summary>
+    Public Sub Modal(ByVal name As String, ByVal start As Action, ByVal act As Action(Of Form))
+        expected = name
+        Host.act = act
+        start()
+        Assert.True(expected Is Nothing, name & " was not shown")
+    End Sub
+
+    ''' <summary>The text of a message box, which Mono draws rather than puts in a control.</summary>
+    Public Function MessageText(ByVal box As Form) As String
+        Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+    End Function
 
     Public ReadOnly Property Document As RichTextBox
         Get
@@ -65,38 +103,6 @@ Public Module Host
 
     Public Function OpenForm(Of T As Form)() As T
         Return System.Windows.Forms.Application.OpenForms.OfType(Of T)().SingleOrDefault()
-    End Function
-
-    ''' <summary>
-    ''' Calls start, which opens a modal form of class name; act runs on that form from inside its
-    ''' modal loop, and the form is closed if act leaves it open. Returns when start does.
-    ''' </summary>
-    Public Sub Modal(ByVal name As String, ByVal start As Action, ByVal act As Action(Of Form))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        Dim failure As Exception = Nothing
-        Dim seen As Boolean
-        AddHandler timer.Tick, Sub()
-                                   Dim f As Form = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = name AndAlso o.Visible)
-                                   If f Is Nothing Then Return
-                                   timer.Stop()
-                                   seen = True
-                                   Try
-                                       act(f)
-                                   Catch ex As Exception
-                                       failure = ex
-                                   End Try
-                                   If f.Visible Then f.Close()
-                               End Sub
-        timer.Start()
-        start()
-        timer.Dispose()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
-        Assert.True(seen, name & " was not shown")
-    End Sub
-
-    ''' <summary>The text of a message box, which Mono draws rather than puts in a control.</summary>
-    Public Function MessageText(ByVal box As Form) As String
-        Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
     End Function
 
     ''' <summary>Line n of a data file beside the add-in, such as asli.txt, the text of absolute verse n.</summary>

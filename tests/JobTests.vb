@@ -78,6 +78,7 @@ Public Class JobTests
                Dim f As frmSearch = OpenForm(Of frmSearch)()
                WaitFor(Function() f.cbTranslation.Items.Count > 0)
                f.cbTranslation.SelectedItem = "English.txt"
+               curTerjamah = "\Translation\R2L Urdu.txt"
 
                Modal("frmKeyboard", Sub() f.btKb.PerformClick(),
                      Sub(kb)
