@@ -41,12 +41,7 @@ Module Module1
 
     ''' <summary>Sizes the arrays that prepare and the forms fill.</summary>
     Public Sub load()
-        Dim n As Integer
-        Dim c As String = Dir(App_Path() & "\Translation\*.txt")
-        While c <> ""
-            n = n + 1
-            c = Dir()
-        End While
+        Dim n As Integer = IO.Directory.GetFiles(App_Path() & "\Translation", "*.txt").Length
         ReDim surat(114)
         ReDim listTerjemah(n - 1)
         ReDim ltTer(n - 1)

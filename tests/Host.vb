@@ -105,6 +105,28 @@ Public Module Host
         Return System.Windows.Forms.Application.OpenForms.OfType(Of T)().SingleOrDefault()
     End Function
 
+    ''' <summary>Opens frmChoose from the menu on a verse range, with these translations ticked.</summary>
+    Public Function Choose(ByVal surah As Integer, ByVal from As Integer, ByVal [to] As Integer, ByVal translations() As String) As frmChoose
+        ClickMenu("Get Arabic or Translation of Al-Quran")
+        Dim f As frmChoose = OpenForm(Of frmChoose)()
+        f.cbSurat.SelectedIndex = surah - 1
+        f.cbFrom.SelectedIndex = from - 1
+        f.cbTo.SelectedItem = [to]
+        f.chTranslation.Checked = translations.Length > 0
+        For i As Integer = 0 To f.lstSurat.Items.Count - 1
+            f.lstSurat.SetItemChecked(i, translations.Contains(f.lstSurat.Items(i).ToString()))
+        Next
+        Return f
+    End Function
+
+    ''' <summary>Opens frmSearch from the menu once it has loaded the verses and the translations.</summary>
+    Public Function OpenSearch() As frmSearch
+        ClickMenu("Search Al-Quran")
+        Dim f As frmSearch = OpenForm(Of frmSearch)()
+        WaitFor(Function() f.cbTranslation.Items.Count > 0)
+        Return f
+    End Function
+
     ''' <summary>Line n of a data file beside the add-in, such as asli.txt, the text of absolute verse n.</summary>
     Public Function DataLine(ByVal file As String, ByVal n As Integer) As String
         Return IO.File.ReadAllLines(IO.Path.Combine(App_Path(), file))(n - 1)

@@ -30,14 +30,7 @@ Public Class JobTests
     <Fact>
     Public Sub Choose_types_a_verse_range_in_Arabic_and_its_translation()
         Ui(Sub()
-               ClickMenu("Get Arabic or Translation of Al-Quran")
-               Dim f As frmChoose = OpenForm(Of frmChoose)()
-               f.cbSurat.SelectedIndex = 1
-               f.cbFrom.SelectedIndex = 254
-               f.chTranslation.Checked = True
-               For i As Integer = 0 To f.lstSurat.Items.Count - 1
-                   f.lstSurat.SetItemChecked(i, f.lstSurat.Items(i).ToString() = "English.txt")
-               Next
+               Dim f As frmChoose = Choose(2, 255, 255, {"English.txt"})
                f.btOK.PerformClick()
 
                Dim lines() As String = Document.Lines
@@ -74,9 +67,7 @@ Public Class JobTests
     <Fact>
     Public Sub Search_finds_what_the_keyboard_typed_shows_it_coloured_and_types_it()
         Ui(Sub()
-               ClickMenu("Search Al-Quran")
-               Dim f As frmSearch = OpenForm(Of frmSearch)()
-               WaitFor(Function() f.cbTranslation.Items.Count > 0)
+               Dim f As frmSearch = OpenSearch()
                f.cbTranslation.SelectedItem = "English.txt"
                curTerjamah = "\Translation\R2L Urdu.txt"
 

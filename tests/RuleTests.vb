@@ -66,9 +66,7 @@ Public Class RuleTests
     <Fact>
     Public Sub Word_search_needs_every_word_whole_and_Free_search_a_substring_in_any_case()
         Ui(Sub()
-               ClickMenu("Search Al-Quran")
-               Dim f As frmSearch = OpenForm(Of frmSearch)()
-               WaitFor(Function() f.cbTranslation.Items.Count > 0)
+               Dim f As frmSearch = OpenSearch()
                f.opTrans.Checked = True
                f.cbTranslation.SelectedItem = "English.txt"
 
@@ -124,19 +122,6 @@ Public Class RuleTests
            End Sub)
     End Sub
 
-    Private Shared Function Choose(ByVal surah As Integer, ByVal from As Integer, ByVal [to] As Integer, ByVal translations() As String) As frmChoose
-        ClickMenu("Get Arabic or Translation of Al-Quran")
-        Dim f As frmChoose = OpenForm(Of frmChoose)()
-        f.cbSurat.SelectedIndex = surah - 1
-        f.cbFrom.SelectedIndex = from - 1
-        f.cbTo.SelectedItem = [to]
-        f.chTranslation.Checked = translations.Length > 0
-        For i As Integer = 0 To f.lstSurat.Items.Count - 1
-            f.lstSurat.SetItemChecked(i, translations.Contains(f.lstSurat.Items(i).ToString()))
-        Next
-        Return f
-    End Function
-
     <Fact>
     Public Sub Switch_types_each_verse_then_its_translation_then_the_address()
         Ui(Sub()
@@ -165,7 +150,18 @@ Public Class RuleTests
     <Fact>
     Public Sub Page_mode_types_the_page_and_its_translation_across_surahs()
         Ui(Sub()
-               Dim f As frmChoose = Choose(1, 1, 1, {"English.txt"})
+               ' Pages 1 and 2 are typed line by line, centred.
+               Dim f As frmChoose = Choose(1, 1, 1, {})
+               f.chPage.Checked = True
+               f.cbPage.SelectedItem = 1
+               f.btOK.PerformClick()
+               Assert.Equal({"سُورَةُ الفاتحة"}.Concat(Enumerable.Range(1, 7).Select(Function(v) DataLine("asli.txt", v) & " " & ChrW(&H660 + v))),
+                            Document.Lines.Select(Function(l) l.Trim()).Where(Function(l) l <> ""))
+               Document.Select(Document.Text.IndexOf("سُورَةُ"), 0)
+               Assert.Equal(HorizontalAlignment.Center, Document.SelectionAlignment)
+
+               Document.Clear()
+               f = Choose(1, 1, 1, {"English.txt"})
                f.chPage.Checked = True
                f.cbPage.SelectedItem = 604
                f.btOK.PerformClick()
