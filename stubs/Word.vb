@@ -31,7 +31,7 @@ Namespace Microsoft.Office.Interop.Word
         Public ReadOnly Property CommandBars As Microsoft.Office.Core.CommandBars
         Public ReadOnly Property Selection As Selection
         Public ReadOnly Property ActiveDocument As New Document
-        ''' <summary>False while the add-in types a long run; the window is redrawn when it is set back to True.</summary>
+        ''' <summary>Word stops redrawing while this is False; here the window is redrawn when it turns True again.</summary>
         Public Property ScreenUpdating As Boolean
             Get
                 Return updating
