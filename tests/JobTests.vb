@@ -117,14 +117,12 @@ Public Class JobTests
                          Assert.False(f.Visible)
                      End Sub)
                Try
-                   ' A new instance reads what Save wrote to the user's settings file.
-                   Dim stored As New Global.QuranInMsWordVer2.My.MySettings
-                   Assert.Equal(22, stored.ArabicFontSize)
-                   Assert.True(stored.ArabicFontBold)
-                   Assert.Equal(14, stored.TranslationSize)
-                   Assert.Equal("Tahoma", stored.TranslationFont)
-                   Assert.True(stored.TranlationFontBold)
-                   Assert.Equal("English.txt", stored.DefaulTranslation)
+                   ' The next start reads what Save wrote to the user's settings file, all seven settings.
+                   Dim userConfig As String = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories) _
+                       .Where(Function(c) File.ReadAllText(c).Contains("QuranInMsWordVer2.My.MySettings")).OrderBy(Function(c) File.GetLastWriteTimeUtc(c)).Last()
+                   Dim stored As Dictionary(Of String, String) = Xml.Linq.XDocument.Load(userConfig).Descendants("setting").ToDictionary(Function(s) s.Attribute("name").Value, Function(s) s.Element("value").Value)
+                   Assert.Equal(New Dictionary(Of String, String) From {{"ArabicFont", "KFGQPC Uthmanic Script HAFS"}, {"ArabicFontSize", "22"}, {"ArabicFontBold", "True"},
+                                {"TranslationFont", "Tahoma"}, {"TranslationSize", "14"}, {"TranlationFontBold", "True"}, {"DefaulTranslation", "English.txt"}}, stored)
                Finally
                    Global.QuranInMsWordVer2.My.MySettings.Default.Reset()
                End Try
