@@ -181,15 +181,18 @@ Public Class RuleTests
     Public Sub STOP_ends_the_typing_and_the_next_OK_types_again()
         Ui(Sub()
                Dim f As frmChoose = Choose(2, 1, 286, {})
+               ' STOP is clicked once the document holds a verse; each typed verse ends in its number.
                Dim timer As New System.Windows.Forms.Timer With {.Interval = 1}
                AddHandler timer.Tick, Sub()
+                                          If Document.TextLength = 0 Then Exit Sub
                                           timer.Stop()
                                           Assert.Equal("STOP", f.btOK.Text)
                                           f.btOK.PerformClick()
                                       End Sub
                timer.Start()
                f.btOK.PerformClick()
-               Assert.InRange(Document.Lines.Length, 1, 100)
+               Assert.InRange(RegularExpressions.Regex.Matches(Document.Text, "[٠-٩]+").Count, 1, 100)
+               Assert.Equal("OK", f.btOK.Text)
 
                Document.Clear()
                Choose(1, 1, 1, {}).btOK.PerformClick()
