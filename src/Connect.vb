@@ -170,7 +170,7 @@ Public Class Connect
         ctrl3.Tag = "3"
         ctrl4.Tag = "4"
         ctrl5.Tag = "5"
-        ctrl5.Tag = "6"
+        ctrl5a.Tag = "6"
 
         ' The right-click copies take the menu-bar Tag plus a trailing 1, for example "2"
         ' becomes "21", so they never collide with the menu-bar buttons.

@@ -96,10 +96,12 @@ Public Class defTerjemah
         If asalnya = vbNullString Then
             FileGet(1, page) ' baca semua
             low = IndexOf(page, _t, pjgawal)
+            ' A last line without a line end ends at the end of the file.
+            If low < 0 Then low = LOF(1)
             fp = FreeFile()
             FileOpen(fp, idx, OpenMode.Random, OpenAccess.Write, OpenShare.Default, 4)
-            ' IndexOf reports no match as -1 and never reports index 0, so any value of 0 or less
-            ' ends the scan.
+            ' After the last line, the Else below writes the position where a next line would start
+            ' and ends the scan.
             Do While low > 0
                 x = x + 1
                 ' Each record is the 1-based file position where a line starts.
@@ -108,8 +110,9 @@ Public Class defTerjemah
                 ' low + pjMark, which is file position low + pjMark + 1. Example: CRLF at index 10
                 ' gives a next line at position 13.
                 pjgawal = low + pjMark + 1
-                If LOF(1) > pjgawal + pjMark Then
-                    low = IndexOf(page, _t, pjgawal + pjMark - 1)
+                If LOF(1) >= pjgawal Then
+                    low = IndexOf(page, _t, pjgawal - 1)
+                    If low < 0 Then low = LOF(1)
                 Else
                     low = 0
                     FilePut(fp, pjgawal, -1)
@@ -315,6 +318,9 @@ Public Class defTerjemah
 
             Catch ex As Exception
                 nextIDX.u = 0
+                FileClose(fp)
+                ' File number 0 would close every open file.
+                If fp2 > 0 Then FileClose(fp2)
                 Return System.Text.Encoding.Unicode.GetString(hsl)
             End Try
 
@@ -346,36 +352,38 @@ Public Class defTerjemah
 
             'baca indeknya
             FileOpen(fp, idx, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 4)
+            Try
+                fp2 = FreeFile()
+                FileOpen(fp2, mvarFileName, OpenMode.Binary, OpenAccess.Read)
 
-            fp2 = FreeFile()
-            FileOpen(fp2, mvarFileName, OpenMode.Binary, OpenAccess.Read)
+                FileGet(fp, firstIDX, ind)
 
-            FileGet(fp, firstIDX, ind)
+                FileGet(fp, nextIDX, ind + 1)
 
-            FileGet(fp, nextIDX, ind + 1)
+                Seek(fp2, firstIDX.u)
+                If nextIDX.u = 0 Then
+                    nextIDX.u = LOF(fp2) + 1 + pjMark
+                End If
 
-            Seek(fp2, firstIDX.u)
-            If nextIDX.u = 0 Then
-                nextIDX.u = LOF(fp2) + 1 + pjMark
-            End If
-
-            _size = nextIDX.u - firstIDX.u - pjMark
-            _start = firstIDX.u
-            ReDim bb(_size - 1)
-            ReDim pp(-1)
-            Select Case jenis
-                Case 0
-                    FileGet(fp2, bb, firstIDX.u)
-                    pp = bb
-                Case 1
-                    FileGet(fp2, bb, firstIDX.u)
-                    pp = myUTF82UTF16(bb)
-                Case 2
-                    FileGet(fp2, bb, firstIDX.u)
-                    pp = byteToString(bb)
-            End Select
-            FileClose(fp)
-            FileClose(fp2)
+                _size = nextIDX.u - firstIDX.u - pjMark
+                _start = firstIDX.u
+                ReDim bb(_size - 1)
+                ReDim pp(-1)
+                Select Case jenis
+                    Case 0
+                        FileGet(fp2, bb, firstIDX.u)
+                        pp = bb
+                    Case 1
+                        FileGet(fp2, bb, firstIDX.u)
+                        pp = myUTF82UTF16(bb)
+                    Case 2
+                        FileGet(fp2, bb, firstIDX.u)
+                        pp = byteToString(bb)
+                End Select
+            Finally
+                FileClose(fp)
+                FileClose(fp2)
+            End Try
 
             Return System.Text.Encoding.Unicode.GetString(pp)
 

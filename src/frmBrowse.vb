@@ -96,6 +96,7 @@ Public Class frmBrowse
         Using drawBrush2 As New SolidBrush(e.ForeColor)
             e.Graphics.DrawString(surat(e.Index + 1).nama_arabic.Trim(), f, drawBrush2, rect2)
         End Using
+        f.Dispose()
 
     End Sub
 

@@ -10,7 +10,8 @@ Public Class frmChoose
     End Sub
 
     Private Sub frmChoose_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        winact = spy = spy & "FActivate: " & Now.ToString & vbCrLf
+        winact = True
+        spy = spy & "FActivate: " & Now.ToString & vbCrLf
     End Sub
 
     Private Sub frmChoose_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
@@ -150,6 +151,7 @@ Public Class frmChoose
         Using b As New SolidBrush(e.ForeColor)
             e.Graphics.DrawString(surat(e.Index + 1).nama_arabic.Trim, fnt, b, rct3)
         End Using
+        fnt.Dispose()
 
 
     End Sub

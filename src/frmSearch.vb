@@ -281,6 +281,7 @@ Public Class frmSearch
                 End If
 
             ElseIf opFree.Checked Then
+                RichTextBox2.Text = translation(itung(lstHasil.SelectedIndex)).Replace(" - ", "-").Trim
                 displayFree()
                 Exit Sub
 
@@ -603,7 +604,7 @@ Public Class frmSearch
                 ' after the attempt's first letter.
                 If pos = -1 Or pos - before > 3 Then
                     found = True 'kata duluan ditemukan
-                    pos = pos2 + 1
+                    pos = pos2
 
                     Exit For
                 End If

@@ -5,9 +5,9 @@ Public Class RuleTests
     <InlineData("utf-8-bom")>
     <InlineData("utf-8")>
     <InlineData("ansi")>
-    Public Sub The_line_reader_reads_each_encoding_it_detects_first_and_last_line_included(ByVal kind As String)
+    Public Sub The_line_reader_reads_each_encoding_it_detects_first_empty_and_last_line_included(ByVal kind As String)
         ' Without a BOM, a first byte above 7F means UTF-8 with LF lines; 1-, 2- and 3-byte characters.
-        Dim lines() As String = {"بسم الله", "Café — ب", "آخر last"}
+        Dim lines() As String = {"بسم الله", "", "Café — ب", "آخر last"}
         Dim encoding As Encoding = New UTF8Encoding(False)
         Dim newLine As String = vbCrLf
         Select Case kind
@@ -16,16 +16,17 @@ Public Class RuleTests
             Case "utf-8" : newLine = vbLf
             Case "ansi"
                 encoding = Encoding.GetEncoding(28591)
-                lines = {"first", "Café", "last"}
+                lines = {"first", "", "Café", "z"}
         End Select
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
-        File.WriteAllText(Path.Combine(folder, kind & ".txt"), String.Join(newLine, lines) & newLine, encoding)
+        ' The UTF-8 file's last line has no line end.
+        File.WriteAllText(Path.Combine(folder, kind & ".txt"), String.Join(newLine, lines) & If(kind = "utf-8", "", newLine), encoding)
 
         Dim reader As New defTerjemah
         reader.path = folder
         reader.FileName = "/" & kind & ".txt"
-        For i As Integer = 1 To 3
+        For i As Integer = 1 To 4
             Assert.Equal(lines(i - 1), reader(i))
             Assert.Equal(lines(i - 1), reader.Isi2(i))
         Next
@@ -88,6 +89,16 @@ Public Class RuleTests
                f.RichTextBox2.Select(at, 7)
                Assert.Equal(System.Drawing.Color.Blue, f.RichTextBox2.SelectionColor)
 
+               ' Quran, Free: the hit is coloured from the second lam of ٱللَّهُ, once the try at the first
+               ' fails; the view it swaps to holds the hit's translation.
+               f.opQuran.Checked = True
+               f.opFree.Checked = True
+               f.txtSearchq.Text = "له ربكم"
+               f.cbSearch.PerformClick()
+               Assert.Equal("[Al-An'am:102]", f.lstHasil.Items(0))
+               f.RichTextBox1.Select(DataLine("asli.txt", 891).IndexOf("ٱلل") + 2, 14)
+               Assert.Equal(System.Drawing.Color.Blue, f.RichTextBox1.SelectionColor)
+               Assert.Equal(DataLine("Translation/English.txt", 891), f.RichTextBox2.Text)
            End Sub)
     End Sub
 
