@@ -255,7 +255,8 @@ Public Class frmSearch
             ' original text split below. The coloring depends on that.
             a = h2.Split(" ")
             ReDim arrword(0)
-
+            ' Every mode shows the hit's translation in the view that a click swaps to.
+            RichTextBox2.Text = translation(itung(lstHasil.SelectedIndex)).Replace(" - ", "-").Trim
 
             If opWord.Checked Then
                 'ist (8) word search
@@ -281,14 +282,12 @@ Public Class frmSearch
                 End If
 
             ElseIf opFree.Checked Then
-                RichTextBox2.Text = translation(itung(lstHasil.SelectedIndex)).Replace(" - ", "-").Trim
                 displayFree()
                 Exit Sub
 
             ElseIf opRoot.Checked Then
 
             End If
-            RichTextBox2.Text = translation(itung(lstHasil.SelectedIndex)).Replace(" - ", "-").Trim
 
             RichTextBox1.Text = h2
             Dim j3 As Integer = 0
