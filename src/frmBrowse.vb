@@ -101,7 +101,7 @@ Public Class frmBrowse
     End Sub
 
     
-    Private Sub lstSurat_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstSurat.SelectedIndexChanged
+    Private Sub lstSurat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstSurat.SelectedIndexChanged
         lstayat.Items.Clear()
 
         For i = 1 To surat(lstSurat.SelectedIndex + 1).jumlah_ayat
@@ -113,7 +113,7 @@ Public Class frmBrowse
 
     End Sub
 
-    Private Sub lstayat_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstayat.SelectedIndexChanged
+    Private Sub lstayat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstayat.SelectedIndexChanged
         dis()
     End Sub
 

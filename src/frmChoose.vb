@@ -106,7 +106,7 @@ Public Class frmChoose
     ''' In page mode the surah and verse combos are disabled. Verse Address stays available in both
     ''' modes.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chPage.CheckedChanged
+    Private Sub chPage_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chPage.CheckedChanged
         cbAV.Enabled = True
         If chPage.Checked = True Then
             cbPage.Enabled = True
@@ -178,7 +178,7 @@ Public Class frmChoose
         cbTo.Text = cbFrom.SelectedIndex + 1
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
+    Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
         Dim i As Integer
         Dim ayat, j As Integer
         jumlah_terjemah = lstSurat.CheckedItems.Count

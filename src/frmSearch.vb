@@ -137,9 +137,9 @@ Public Class frmSearch
     End Sub
     Dim c() As String
     ''' <summary>
-    ''' This handles cbSearch, the Search/Stop button.
+    ''' cbSearch is the Search/Stop button.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSearch.Click
+    Private Sub cbSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSearch.Click
         If cbSearch.Text = "Search" Then
 
 
@@ -686,7 +686,7 @@ Public Class frmSearch
 
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If lstHasil.Items.Count > 0 Then
             surahnumber = carisurah(itung(lstHasil.SelectedIndex))
             ayatfrom = itung(lstHasil.SelectedIndex) - surat(surahnumber).pos_ayat
