@@ -191,32 +191,32 @@ Public Class Connect
     ''' </summary>
     Public Sub prepare()
         Dim a As Integer
-        Dim c As String
+        Dim fileName As String
         Dim d As Integer
-        Dim e As StreamReader = File.OpenText(Module1.App_Path() & "\surah.txt")
-        While Not e.EndOfStream
+        Dim reader As StreamReader = File.OpenText(Module1.App_Path() & "\surah.txt")
+        While Not reader.EndOfStream
             ' Each line needs at least four comma-separated fields: name, Arabic name, verse
             ' count and position. Fewer fields throw IndexOutOfRangeException, and a
             ' non-numeric count or position makes Integer.Parse throw.
-            Dim h As String = e.ReadLine()
-            Dim f() As String
-            f = h.Split(","c)
+            Dim line As String = reader.ReadLine()
+            Dim fields() As String
+            fields = line.Split(","c)
             ' The counter rises before the store, so entries start at index 1 and the third
             ' line fills surat(3); surat must hold one slot more than the line count.
             d = d + 1
-            Module1.surat(d).nama_dun = f(0)
-            Module1.surat(d).nama_arabic = f(1)
-            Module1.surat(d).jumlah_ayat = Integer.Parse(f(2))
-            Module1.surat(d).pos_ayat = Integer.Parse(f(3))
+            Module1.surat(d).nama_dun = fields(0)
+            Module1.surat(d).nama_arabic = fields(1)
+            Module1.surat(d).jumlah_ayat = Integer.Parse(fields(2))
+            Module1.surat(d).pos_ayat = Integer.Parse(fields(3))
         End While
-        e.Close()
+        reader.Close()
         ' Dir with a pattern starts the search, Dir() with no argument returns the next match,
         ' and an empty string ends the list.
-        c = Dir(Module1.App_Path() & "\Translation\*.txt", FileAttribute.Normal)
-        While c <> ""
+        fileName = Dir(Module1.App_Path() & "\Translation\*.txt", FileAttribute.Normal)
+        While fileName <> ""
             ' Translation file names are stored from index 0, without their folder.
-            Module1.listTerjemah(a) = c
-            c = Dir()
+            Module1.listTerjemah(a) = fileName
+            fileName = Dir()
             a = a + 1
         End While
         ' jmlter holds the highest filled index of listTerjemah, so three files give 2 and no

@@ -10,8 +10,8 @@ Public Class defTerjemah
     ''' One Integer, so one record is 4 bytes, matching the record length used to write and read the
     ''' index file.
     ''' </summary>
-    Private Structure J
-        Dim u As Integer
+    Private Structure LineStart
+        Dim Pos As Integer
     End Structure
 
     Private mvarFileName As String
@@ -256,8 +256,8 @@ Public Class defTerjemah
     Public ReadOnly Property Isi2(ByVal ind As Integer) As String
         Get
             Dim _BOM() As Byte = {&HEF, &HBB, &HBF}
-            Dim firstIDX As J
-            Dim nextIDX As J
+            Dim firstIDX As LineStart
+            Dim nextIDX As LineStart
             Dim _size As Integer
             Dim _start As Integer
             Dim bb() As Byte
@@ -288,27 +288,27 @@ Public Class defTerjemah
 
                 FileGet(fp, nextIDX, ind + 1)
 
-                Seek(fp2, firstIDX.u)
-                If nextIDX.u = 0 Then
+                Seek(fp2, firstIDX.Pos)
+                If nextIDX.Pos = 0 Then
                     ' Adding 1 + pjMark cancels both the 1-based offset and the terminator
                     ' subtraction below. Example: LOF 100, start 91 and pjMark 2 give 103 - 91 - 2
                     ' = 10 bytes.
-                    nextIDX.u = LOF(fp2) + 1 + pjMark
+                    nextIDX.Pos = LOF(fp2) + 1 + pjMark
                 End If
 
                 ' The terminator is excluded. Example: start 13, next 25 and CRLF give 10 bytes.
-                _size = nextIDX.u - firstIDX.u - pjMark
-                _start = firstIDX.u
+                _size = nextIDX.Pos - firstIDX.Pos - pjMark
+                _start = firstIDX.Pos
                 ReDim bb(_size - 1)
                 Select Case jenis
                     Case 0
-                        FileGet(fp2, bb, firstIDX.u)
+                        FileGet(fp2, bb, firstIDX.Pos)
                         hsl = bb
                     Case 1
-                        FileGet(fp2, bb, firstIDX.u)
+                        FileGet(fp2, bb, firstIDX.Pos)
                         hsl = myUTF82UTF16(bb)
                     Case 2
-                        FileGet(fp2, bb, firstIDX.u)
+                        FileGet(fp2, bb, firstIDX.Pos)
                         hsl = byteToString(bb)
                 End Select
                 FileClose(fp)
@@ -317,7 +317,7 @@ Public Class defTerjemah
                 pp = System.Text.Encoding.Unicode.GetString(hsl)
 
             Catch ex As Exception
-                nextIDX.u = 0
+                nextIDX.Pos = 0
                 FileClose(fp)
                 ' File number 0 would close every open file.
                 If fp2 > 0 Then FileClose(fp2)
@@ -332,8 +332,8 @@ Public Class defTerjemah
     Default Public ReadOnly Property Isi(ByVal ind As Integer) As String
         Get
             Dim _BOM() As Byte = {&HEF, &HBB, &HBF}
-            Dim firstIDX As J
-            Dim nextIDX As J
+            Dim firstIDX As LineStart
+            Dim nextIDX As LineStart
             Dim _size As Integer
             Dim _start As Integer
             Dim bb() As Byte
@@ -360,24 +360,24 @@ Public Class defTerjemah
 
                 FileGet(fp, nextIDX, ind + 1)
 
-                Seek(fp2, firstIDX.u)
-                If nextIDX.u = 0 Then
-                    nextIDX.u = LOF(fp2) + 1 + pjMark
+                Seek(fp2, firstIDX.Pos)
+                If nextIDX.Pos = 0 Then
+                    nextIDX.Pos = LOF(fp2) + 1 + pjMark
                 End If
 
-                _size = nextIDX.u - firstIDX.u - pjMark
-                _start = firstIDX.u
+                _size = nextIDX.Pos - firstIDX.Pos - pjMark
+                _start = firstIDX.Pos
                 ReDim bb(_size - 1)
                 ReDim pp(-1)
                 Select Case jenis
                     Case 0
-                        FileGet(fp2, bb, firstIDX.u)
+                        FileGet(fp2, bb, firstIDX.Pos)
                         pp = bb
                     Case 1
-                        FileGet(fp2, bb, firstIDX.u)
+                        FileGet(fp2, bb, firstIDX.Pos)
                         pp = myUTF82UTF16(bb)
                     Case 2
-                        FileGet(fp2, bb, firstIDX.u)
+                        FileGet(fp2, bb, firstIDX.Pos)
                         pp = byteToString(bb)
                 End Select
             Finally
