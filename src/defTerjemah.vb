@@ -23,14 +23,11 @@ Public Class defTerjemah
         Dim UnicodeFF As Byte 'colomb 1
         Dim UnicodeFE As Byte 'colomb 2
         Dim Unicodebf As Byte 'colomb 3
-        Dim Unicodbb As Byte
-        Dim x As Integer
         Dim asalnya As String
-        Dim _s() As Byte = {CByte(13), CByte(0), CByte(10), CByte(0)}
-        Dim _srn As Byte() = {CByte(13), CByte(10)}
-        Dim _sn As Byte() = {CByte(10)}
+        Dim _s() As Byte = {13, 0, 10, 0}
+        Dim _srn As Byte() = {13, 10}
+        Dim _sn As Byte() = {10}
         Dim _t As Byte() = {}
-        Dim _b As Byte()
         Dim idx As String
         Dim page As Byte()
 
@@ -103,7 +100,6 @@ Public Class defTerjemah
             ' After the last line, the Else below writes the position where a next line would start
             ' and ends the scan.
             Do While low > 0
-                x = x + 1
                 ' Each record is the 1-based file position where a line starts.
                 FilePut(fp, pjgawal, -1)
                 ' low is the 0-based index of the terminator, so the next line starts at 0-based
@@ -255,11 +251,9 @@ Public Class defTerjemah
 
     Public ReadOnly Property Isi2(ByVal ind As Integer) As String
         Get
-            Dim _BOM() As Byte = {&HEF, &HBB, &HBF}
             Dim firstIDX As LineStart
             Dim nextIDX As LineStart
             Dim _size As Integer
-            Dim _start As Integer
             Dim bb() As Byte
             Dim pp As String
             Dim hsl() As Byte
@@ -298,7 +292,6 @@ Public Class defTerjemah
 
                 ' The terminator is excluded. Example: start 13, next 25 and CRLF give 10 bytes.
                 _size = nextIDX.Pos - firstIDX.Pos - pjMark
-                _start = firstIDX.Pos
                 ReDim bb(_size - 1)
                 Select Case jenis
                     Case 0
@@ -331,13 +324,10 @@ Public Class defTerjemah
 
     Default Public ReadOnly Property Isi(ByVal ind As Integer) As String
         Get
-            Dim _BOM() As Byte = {&HEF, &HBB, &HBF}
             Dim firstIDX As LineStart
             Dim nextIDX As LineStart
             Dim _size As Integer
-            Dim _start As Integer
             Dim bb() As Byte
-            Dim hsl As String
             Dim idx As String
             Dim fp, fp2 As Integer
             Dim pp() As Byte
@@ -366,7 +356,6 @@ Public Class defTerjemah
                 End If
 
                 _size = nextIDX.Pos - firstIDX.Pos - pjMark
-                _start = firstIDX.Pos
                 ReDim bb(_size - 1)
                 ReDim pp(-1)
                 Select Case jenis
@@ -392,7 +381,6 @@ Public Class defTerjemah
     End Property
 
     Public Function Displaybrs(ByVal start, ByVal panjang) As String
-        Dim pjng As Integer
         Dim hasil() As Byte
         Dim t As String
         FileClose(10)

@@ -10,7 +10,7 @@ Public Class frmBrowse
         Dim defaultIndex As Integer
         For i = 1 To 114
 
-            lstSurat.Items.Add(CStr(i) & "." & surat(i).nama_dun)
+            lstSurat.Items.Add(i & "." & surat(i).nama_dun)
         Next
 
         'centered

@@ -571,7 +571,6 @@ Public Class frmSearch
         RichTextBox1.Text = h
 
         Dim found As Boolean
-        Dim now As Integer 'huruf yang sekarang mau dicari
         Dim before As Integer 'setelah find panggil 'before' 
         'ditemukan
         pos = -1

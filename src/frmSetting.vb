@@ -12,7 +12,6 @@ Public Class frmSetting
             txtTrFontSize.Text = My.Settings.TranslationSize
             cbTranslationFName.Text = My.Settings.TranslationFont
             Dim FirstName As String
-            Dim ITem As Integer
             ' Dir with a pattern starts a new search. Each later Dir() call returns the next
             ' match, and an empty string ends the list, so Dir() is only valid after this first
             ' call.
@@ -22,8 +21,6 @@ Public Class frmSetting
                 ' Toelichting: Toon bestandsnaam in een lijst.
                 cbTransaction.Items.Add(FirstName)
                 FirstName = Dir()
-                ' Toelichting: Definieer lijstindex.
-                ITem = ITem + 1
             Loop
             Dim fontsCollection As New InstalledFontCollection
             For i As Integer = 0 To fontsCollection.Families.Length - 1
