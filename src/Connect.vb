@@ -1,4 +1,4 @@
-Imports System.io
+Imports System.IO
 Imports Microsoft.Office.Core
 Imports Extensibility
 Imports System.Runtime.InteropServices.Marshal

@@ -500,14 +500,14 @@ Public Class defTerjemah
         applicationObject.Selection.Font.Name = "KFGQPC Uthmanic Script HAFS"
         If q = 1 Or q = 2 Then
             applicationObject.Selection.ParagraphFormat.Alignment = Word.WdParagraphAlignment.wdAlignParagraphCenter
-            ' Chr(11) is a manual line break in Word, so each marker becomes a new line without
-            ' starting a paragraph.
-            applicationObject.Selection.TypeText(Replace(t, "ޠ", Chr(11)) & Chr(11))
+            ' A vertical tab is a manual line break in Word, so each marker becomes a new line
+            ' without starting a paragraph.
+            applicationObject.Selection.TypeText(Replace(t, "ޠ", vbVerticalTab) & vbVerticalTab)
         Else
-            t = Replace(t, Chr(13), Chr(11))
-            t = Replace(t, Chr(12), Chr(11))
-            t = Replace(t, "ޠ", Chr(11))
-            teks = t.Split(Chr(11))
+            t = Replace(t, vbCr, vbVerticalTab)
+            t = Replace(t, vbFormFeed, vbVerticalTab)
+            t = Replace(t, "ޠ", vbVerticalTab)
+            teks = t.Split(vbVerticalTab)
             For i = 0 To UBound(teks)
                 ' Segments of length 0 or 1 left by adjacent breaks are skipped.
                 If Len(teks(i)) > 1 Then
@@ -518,7 +518,7 @@ Public Class defTerjemah
                     Else
                         applicationObject.Selection.ParagraphFormat.Alignment = Word.WdParagraphAlignment.wdAlignParagraphJustify
                         applicationObject.Selection.TypeText(teks(i))
-                        applicationObject.Selection.TypeText(Chr(11))
+                        applicationObject.Selection.TypeText(vbVerticalTab)
                         If i < UBound(teks) Then ' jika ada surah baru atau bismillah baru, pindah baru
                             ' A new paragraph is started before a following surah heading, or
                             ' before a bismillah that is not on the first line.

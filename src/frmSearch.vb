@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Windows.Forms.SelectionMode
 Imports System.Runtime.InteropServices
 Imports office = Microsoft.Office.Core
-Imports System.io
+Imports System.IO
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Word 'here is namespace for reference to Word.
 Public Class frmSearch
@@ -533,14 +533,14 @@ Public Class frmSearch
 
     Private Sub txtSearch_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSearch.KeyPress
         '13 keycode of enter fn FARSI
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             cbSearch.PerformClick()
         End If
     End Sub
 
     Private Sub txtSearchq_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSearchq.KeyPress
         'Fn TO ARAB
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             cbSearch.PerformClick()
         End If
     End Sub

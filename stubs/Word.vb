@@ -93,10 +93,10 @@ Namespace Microsoft.Office.Interop.Word
         Public ReadOnly Property ParagraphFormat As New ParagraphFormat
         Public ReadOnly Property Range As New Range
 
-        ''' <summary>Inserts text at the caret in the current font, direction and alignment; Chr(11) is a manual line break.</summary>
+        ''' <summary>Inserts text at the caret in the current font, direction and alignment; a vertical tab is a manual line break.</summary>
         Public Sub TypeText(ByVal Text As String)
             Dim start As Integer = document.SelectionStart
-            document.SelectedText = Text.Replace(Chr(11), vbLf)
+            document.SelectedText = Text.Replace(vbVerticalTab, vbLf)
             Dim [end] As Integer = document.SelectionStart
             document.Select(start, [end] - start)
             document.SelectionFont = New Drawing.Font(Font.Name, Font.Size, If(Font.Bold, Drawing.FontStyle.Bold, Drawing.FontStyle.Regular))
