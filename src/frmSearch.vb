@@ -23,8 +23,8 @@ Public Class frmSearch
     Dim fontnormal As New System.Drawing.Font("Arial", 10)
     Dim ygdisearch As String = ""
     Dim h As String = ""
-    Dim HH As String = ""
-    Dim f As Integer
+    Dim currAyahText As String = ""
+    Dim currSurah As Integer
     Dim currPositionSearchAyah As Integer
     Private count As Integer = 0
     Dim temu As Boolean
@@ -135,7 +135,7 @@ Public Class frmSearch
         End If
         
     End Sub
-    Dim c() As String
+    Dim words() As String
     ''' <summary>
     ''' cbSearch is the Search/Stop button.
     ''' </summary>
@@ -167,7 +167,7 @@ Public Class frmSearch
                 ' it. itung(i) is the verse number of list item i.
                 ReDim Preserve itung(count)
 
-                f = carisurah(currPositionSearchAyah) ' no surah
+                currSurah = carisurah(currPositionSearchAyah) ' no surah
 
                 ' contoh : kalimat c1 c2 c3 
                 ' ketemu = 1 .. 2, 1=1 dan 2=2
@@ -175,11 +175,11 @@ Public Class frmSearch
 
                 'SINI ! ARAB GUNDUL BELUM DIHAPUS DENGAN HURUF ARAB FARSI, KARENA Lebih efisien dan proses pencarian cepat
                 If opTrans.Checked Then
-                    HH = translation(currPositionSearchAyah).ToLower
+                    currAyahText = translation(currPositionSearchAyah).ToLower
                     ygdisearch = txtSearch.Text.Trim
 
                 Else
-                    HH = arabgundul(currPositionSearchAyah)
+                    currAyahText = arabgundul(currPositionSearchAyah)
                     ' The term goes through hapustanda so it is in the same stripped form as
                     ' arabgundul.
                     ygdisearch = hapustanda(txtSearchq.Text.Trim)
@@ -187,7 +187,7 @@ Public Class frmSearch
                 End If
                 ' An empty term matches every verse.
                 If ygdisearch.Trim.Length = 0 Then
-                    lstHasil.Items.Add("[" & surat(f).nama_dun & ":" & currPositionSearchAyah - surat(f).pos_ayat & "]")
+                    lstHasil.Items.Add("[" & surat(currSurah).nama_dun & ":" & currPositionSearchAyah - surat(currSurah).pos_ayat & "]")
                     itung(count) = currPositionSearchAyah
                     count = count + 1
 
@@ -264,9 +264,9 @@ Public Class frmSearch
                 'pembandingan kata kunci dan setiap kata yang ada di ayat
                 If a IsNot Nothing Then
                     For j = 0 To UBound(a)
-                        If c IsNot Nothing Then
-                            For j2 = 0 To UBound(c)
-                                If a(j) = c(j2) Then
+                        If words IsNot Nothing Then
+                            For j2 = 0 To UBound(words)
+                                If a(j) = words(j2) Then
                                     ReDim Preserve arrword(k)
                                     arrword(k) = j 'indeks katanya dimasukkan dlm array 
                                     k = k + 1
@@ -348,8 +348,8 @@ Public Class frmSearch
                 'translation word search or Free search
 
 
-                If c IsNot Nothing Then
-                    For j2 = 0 To UBound(c)
+                If words IsNot Nothing Then
+                    For j2 = 0 To UBound(words)
 
 
                         boom = -1
@@ -357,12 +357,12 @@ Public Class frmSearch
                             ' Find matches whole words and, without MatchCase, ignores case. Each
                             ' search starts one past the last hit, and the loop ends when Find
                             ' returns -1.
-                            boom = RichTextBox2.Find(c(j2), boom + 1, RichTextBoxFinds.WholeWord)
+                            boom = RichTextBox2.Find(words(j2), boom + 1, RichTextBoxFinds.WholeWord)
 
 
                             If boom > -1 Then
                                 RichTextBox2.SelectionStart = boom
-                                RichTextBox2.SelectionLength = Len(c(j2))
+                                RichTextBox2.SelectionLength = Len(words(j2))
 
                                 RichTextBox2.SelectionColor = Color.Blue
                             End If
@@ -494,13 +494,13 @@ Public Class frmSearch
 
     Public Sub wordsearch()
        'pemisahan kata(words)
-        c = ygdisearch.Split(" ")
+        words = ygdisearch.Split(" ")
         'pencarian ayat
 
-        If UBound(c) = 0 Then 'hanya satu kata
+        If UBound(words) = 0 Then 'hanya satu kata
             'jika kata ditemukan dan merupakan kata dimaksud
-            If HH.IndexOf(" " & c(0).ToLower & " ") >= 0 Then
-                lstHasil.Items.Add("[" & surat(f).nama_dun & ":" & currPositionSearchAyah - surat(f).pos_ayat & "]")
+            If currAyahText.IndexOf(" " & words(0).ToLower & " ") >= 0 Then
+                lstHasil.Items.Add("[" & surat(currSurah).nama_dun & ":" & currPositionSearchAyah - surat(currSurah).pos_ayat & "]")
                 itung(count) = currPositionSearchAyah
                 count = count + 1
             End If
@@ -511,9 +511,9 @@ Public Class frmSearch
 
             ' With several words, every word must occur as a whole word, in any order. The first
             ' missing word stops the check.
-            For i = 0 To UBound(c)
+            For i = 0 To UBound(words)
                 'jika kata ditemukan dan merupakan kata dimaksud
-                If HH.IndexOf(" " & c(i).ToLower & " ") >= 0 Then
+                If currAyahText.IndexOf(" " & words(i).ToLower & " ") >= 0 Then
                     temu = True
                 Else
                     temu = False
@@ -522,7 +522,7 @@ Public Class frmSearch
                 System.Windows.Forms.Application.DoEvents()
             Next
             If temu = True Then
-                lstHasil.Items.Add("[" & surat(f).nama_dun & ":" & currPositionSearchAyah - surat(f).pos_ayat & "]")
+                lstHasil.Items.Add("[" & surat(currSurah).nama_dun & ":" & currPositionSearchAyah - surat(currSurah).pos_ayat & "]")
                 itung(count) = currPositionSearchAyah
                 count = count + 1
                 ' temu is cleared so the next verse starts unmatched.
@@ -547,10 +547,10 @@ Public Class frmSearch
 
     Public Sub freeSearch()
 
-        c = ygdisearch.Split(" ")
+        words = ygdisearch.Split(" ")
         ' A free match is a substring anywhere in the verse, even across word boundaries.
-        If HH.IndexOf(ygdisearch.Trim.ToLower) >= 0 Then
-            lstHasil.Items.Add("[" & surat(f).nama_dun & ":" & currPositionSearchAyah - surat(f).pos_ayat & "]")
+        If currAyahText.IndexOf(ygdisearch.Trim.ToLower) >= 0 Then
+            lstHasil.Items.Add("[" & surat(currSurah).nama_dun & ":" & currPositionSearchAyah - surat(currSurah).pos_ayat & "]")
             itung(count) = currPositionSearchAyah
             count = count + 1
         End If

@@ -11,16 +11,16 @@ Public Class frmSetting
             cbTransaction.Text = My.Settings.DefaulTranslation
             txtTrFontSize.Text = My.Settings.TranslationSize
             cbTranslationFName.Text = My.Settings.TranslationFont
-            Dim FirstName As String
+            Dim fileName As String
             ' Dir with a pattern starts a new search. Each later Dir() call returns the next
             ' match, and an empty string ends the list, so Dir() is only valid after this first
             ' call.
-            FirstName = Dir(App_Path() & "\Translation\" & "*.txt")
+            fileName = Dir(App_Path() & "\Translation\" & "*.txt")
             cbTransaction.Items.Clear()
-            Do While FirstName <> ""
+            Do While fileName <> ""
                 ' Toelichting: Toon bestandsnaam in een lijst.
-                cbTransaction.Items.Add(FirstName)
-                FirstName = Dir()
+                cbTransaction.Items.Add(fileName)
+                fileName = Dir()
             Loop
             Dim fontsCollection As New InstalledFontCollection
             For i As Integer = 0 To fontsCollection.Families.Length - 1
