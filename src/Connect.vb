@@ -345,8 +345,8 @@ Out:
     Private Sub ctrl5a_Click(ByVal Ctrl As _
                        CommandBarButton, ByRef CancelDefault As _
                        Boolean) Handles ctrl5a.Click
-        Dim [set] As New frmSetting
-        [set].ShowDialog()
+        Dim settingForm As New frmSetting
+        settingForm.ShowDialog()
 
     End Sub
 
